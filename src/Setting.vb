@@ -78,6 +78,24 @@ Public Class Setting
         PAN_ID_Box.Text = "0001"
     End Sub
 
+    Private Sub Setting_Start_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+        If WinCT_For_Wireless.RS232C_Open() = False Then
+            Exit Sub
+        End If
+
+        ' NetWork_Making returns False when every step ran.
+        If WinCT_For_Wireless.NetWork_Making() = False Then
+            Dim tmpInI As New Ini_Access(g_SettingPass)
+            tmpInI.WriteIniData("Setting", "PAN_ID", PAN_ID_Box.Text)
+            tmpInI.WriteIniData("Setting", "Channel", Channel_Box.Text)
+            ' Units that join from now on take these into their records.
+            g_PAN_ID = PAN_ID_Box.Text
+            g_Channel = Channel_Box.Text
+            g_NetWork_On = True
+            WinCT_For_Wireless.Test_Btn.Enabled = True
+        End If
+    End Sub
+
     Private Sub Setting_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
         ' Focus is set once the form is visible, because setting it in Load does not take.
         Channel_Box.Focus()

@@ -289,7 +289,7 @@ Partial Class WinCT_For_Wireless
         Me.DataGridView1.MultiSelect = False
         Me.DataGridView1.Name = "DataGridView1"
         Me.DataGridView1.RowHeadersVisible = False
-        Me.DataGridView1.RowTemplate.Height = 21
+        Me.DataGridView1.RowTemplate.Height = 26
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DataGridView1.Size = New System.Drawing.Size(206, 340)
         Me.DataGridView1.TabIndex = 10
@@ -304,7 +304,7 @@ Partial Class WinCT_For_Wireless
         DataGridViewCellStyle1.SelectionBackColor = System.Drawing.Color.White
         DataGridViewCellStyle1.SelectionForeColor = System.Drawing.Color.White
         Me.Connection_Check.DefaultCellStyle = DataGridViewCellStyle1
-        Me.Connection_Check.FlatStyle = System.Windows.Forms.FlatStyle.Popup
+        Me.Connection_Check.FlatStyle = System.Windows.Forms.FlatStyle.Flat
         Me.Connection_Check.HeaderText = "Connection_Check"
         Me.Connection_Check.Name = "Connection_Check"
         Me.Connection_Check.Width = 25
@@ -315,6 +315,7 @@ Partial Class WinCT_For_Wireless
         DataGridViewCellStyle2.BackColor = System.Drawing.Color.White
         DataGridViewCellStyle2.Font = New System.Drawing.Font("ＭＳ Ｐゴシック", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         DataGridViewCellStyle2.ForeColor = System.Drawing.Color.Black
+        DataGridViewCellStyle2.SelectionForeColor = System.Drawing.Color.Black
         Me.Check_Name.DefaultCellStyle = DataGridViewCellStyle2
         Me.Check_Name.HeaderText = "Check_Name"
         Me.Check_Name.Name = "Check_Name"
@@ -356,7 +357,7 @@ Partial Class WinCT_For_Wireless
         DataGridViewCellStyle4.Font = New System.Drawing.Font("MS UI Gothic", 14.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         DataGridViewCellStyle4.ForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle4.SelectionBackColor = System.Drawing.SystemColors.Highlight
-        DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.HighlightText
+        DataGridViewCellStyle4.SelectionForeColor = System.Drawing.SystemColors.ControlText
         DataGridViewCellStyle4.WrapMode = System.Windows.Forms.DataGridViewTriState.[False]
         Me.DataGridView2.DefaultCellStyle = DataGridViewCellStyle4
         Me.DataGridView2.Location = New System.Drawing.Point(225, 69)
@@ -372,7 +373,7 @@ Partial Class WinCT_For_Wireless
         DataGridViewCellStyle5.SelectionForeColor = System.Drawing.SystemColors.HighlightText
         DataGridViewCellStyle5.WrapMode = System.Windows.Forms.DataGridViewTriState.[True]
         Me.DataGridView2.RowHeadersDefaultCellStyle = DataGridViewCellStyle5
-        Me.DataGridView2.RowTemplate.Height = 21
+        Me.DataGridView2.RowTemplate.Height = 28
         Me.DataGridView2.Size = New System.Drawing.Size(555, 488)
         Me.DataGridView2.TabIndex = 12
         '

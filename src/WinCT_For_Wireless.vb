@@ -729,7 +729,7 @@ Public Class WinCT_For_Wireless
     Private Sub DataGridView1_RowPrePaint(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView1.RowPrePaint
         'セルの選択色を透明にする
         e.PaintParts = e.PaintParts And Not _
-        DataGridViewPaintParts.Selected
+        DataGridViewPaintParts.SelectionBackground
     End Sub
 
 #End Region
@@ -758,7 +758,7 @@ Public Class WinCT_For_Wireless
     Private Sub DataGridView2_RowPrePaint(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewRowPrePaintEventArgs) Handles DataGridView2.RowPrePaint
         'セルの選択色を透明にする
         e.PaintParts = e.PaintParts And Not _
-        DataGridViewPaintParts.Selected
+        DataGridViewPaintParts.SelectionBackground
     End Sub
 
 #End Region
@@ -1742,26 +1742,98 @@ Public Class WinCT_For_Wireless
                 Tx_IntervalTimer.Stop()
                 MsgBox("SerialPort be Open or it doesn't exist ", MsgBoxStyle.Critical, "SerialPort Error")
 
-                g_DataCollection = False
-                g_Send_Start = False
-                Connect_Btn.Text = "Connect"
-                Test_Btn.Text = "Test"
-                ConfigGToolStripMenuItem.Enabled = True      'メニュー
-                OpenToolStripMenuItem.Enabled = True      'メニュー
-                SettingSToolStripMenuItem.Enabled = True     'メニュー
-
-                DataGridView1.Enabled = True
-
-                DataGridView1.Columns(1).DefaultCellStyle.ForeColor = Color.Black
-
-                Command_Btn.Enabled = False
-                Tx_IntervalTimer.Stop()
-                Me.Icon = myIcon_Stop
+                DisConnect_Set()
                 Exit Sub
 
             End Try
 
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Returns the form to its disconnected state.
+    ''' </summary>
+    Private Sub DisConnect_Set()
+        g_DataCollection = False
+        g_Send_Start = False
+        Connect_Btn.Text = "Connect"
+        Test_Btn.Text = "Test"
+        ConfigGToolStripMenuItem.Enabled = True      'メニュー
+        OpenToolStripMenuItem.Enabled = True      'メニュー
+        SettingSToolStripMenuItem.Enabled = True     'メニュー
+
+        DataGridView1.Enabled = True
+
+        DataGridView1.Columns(1).DefaultCellStyle.ForeColor = Color.Black
+
+        Command_Btn.Enabled = False
+        Tx_IntervalTimer.Stop()
+        Me.Icon = myIcon_Stop
+    End Sub
+
+    ''' <summary>
+    ''' Opens g_RS232C on the port named by [Setting] Port of Setting.ini. Returns False, after the
+    ''' error box, when the port can't be opened.
+    ''' </summary>
+    Public Function RS232C_Open() As Boolean
+        Try
+            If g_RS232C Is Nothing Then
+                g_RS232C = New SerialPort
+                g_RS232C.NewLine = vbCrLf
+                AddHandler g_RS232C.DataReceived, AddressOf RS232C_DataReceive_Event
+            End If
+            If Not g_RS232C.IsOpen Then
+                g_RS232C.PortName = New Ini_Access(g_SettingPass).GetIniData("Setting", "Port")
+                g_RS232C.Open()
+            End If
+            Return True
+        Catch ex As Exception
+            MsgBox("SerialPort be Open or it doesn't exist ", MsgBoxStyle.Critical, "SerialPort Error")
+            Return False
+        End Try
+    End Function
+
+    Private Sub Connect_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+
+        ' While collecting, the button stops collection.
+        If g_DataCollection Then
+            DisConnect_Set()
+            Exit Sub
+        End If
+
+        ' Network recovery, then every unit of the start-up list is asked whether it is still there.
+        If g_NetWork_On = False Then
+            If RS232C_Open() = False Then
+                Exit Sub
+            End If
+            ConnectNetWork_Making()
+
+            g_RouterData.Clear()
+            ProgressBar1.Maximum = g_StartUpRouterData.Count
+            ProgressBar1.Value = 0
+            ProgressBar1.Visible = True
+            Leave_Check()
+            ProgressBar1.Visible = False
+
+            DataGridView1.Rows.Clear()
+            DataGridViewSet()
+            g_NetWork_On = True
+            Test_Btn.Enabled = True
+        End If
+
+        '収集開始
+        g_DataCollection = True
+        g_Send_Start = Not ALL_CheckBox.Checked
+        Command_Btn.Enabled = ALL_CheckBox.Checked
+        Connect_Btn.Text = "Stop"
+        Test_Btn.Text = "Monitor"
+        ConfigGToolStripMenuItem.Enabled = False
+        OpenToolStripMenuItem.Enabled = False
+        SettingSToolStripMenuItem.Enabled = False
+        DataGridView1.Enabled = False
+        DataGridView1.Columns(1).DefaultCellStyle.ForeColor = Color.Gray
+        Tx_IntervalTimer.Start()
+
     End Sub
 
     Private Sub AllAreaToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AllAreaToolStripMenuItem.Click
