@@ -81,7 +81,7 @@ Partial Class Config
         Me.DataGridView1.RowHeadersDefaultCellStyle = DataGridViewCellStyle2
         Me.DataGridView1.RowHeadersVisible = False
         Me.DataGridView1.RowHeadersWidth = 40
-        Me.DataGridView1.RowTemplate.Height = 21
+        Me.DataGridView1.RowTemplate.Height = 28
         Me.DataGridView1.SelectionMode = System.Windows.Forms.DataGridViewSelectionMode.FullRowSelect
         Me.DataGridView1.Size = New System.Drawing.Size(771, 156)
         Me.DataGridView1.TabIndex = 0

@@ -112,7 +112,7 @@ Public Class Config
 
             If R.IsNewRow = False Then
                 '******* メモリに残っているゲーム機の情報を取得
-                List = g_RouterData(R.Index - 1).Split(CType(vbTab, Char()))
+                List = g_RouterData(R.Index - 1).Split(","c)
                 ' Dashes are stripped from field 3 before it is sent in ATLEAVE; field 0 is the
                 ' text shown in the prompt.
                 List(3) = List(3).Replace("-", "")
