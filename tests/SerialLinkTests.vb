@@ -32,6 +32,41 @@ Public Class SerialLinkTests
     End Sub
 
     <Fact>
+    Public Sub AKnownUnitThatRejoinsWithANewShortAddressIsRevivedAndSaved()
+        Using standin As New ModuleStandIn(1)
+            Run(Sub()
+                    StartProgram(standin.Port, Unit("Scale A", 9).Replace("-000009,", "-000001,"))
+                    Dim setting As Setting = My.MyProject.Forms.Setting
+                    InModal(setting, Sub() Click(Main.OpenToolStripMenuItem2),
+                            Sub()
+                                Click(setting.Setting_Start_Btn)
+                                WaitFor(Function() g_DGV1ListData(0).ShortAddress = "0001")
+                            End Sub)
+                    Dim saved As String = "Scale A,0001,11,0013A2-0040-000001,0001,Q,:,;,111000000,1,1,1"
+                    Assert.Equal({saved}, File.ReadAllLines(Beside("Config.ini")))
+                    Assert.Equal({saved}, g_StartUpRouterData)
+                    Assert.Equal(1, Main.DataGridView1.RowCount)
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AReadingIsSplitAfterItsTimeWithDigitGroupsAndTheDecimalComma()
+        Using standin As New ModuleStandIn(1)
+            Run(Sub()
+                    StartProgram(standin.Port, Unit("Scale A", 1, "110000011"))
+                    Main.ALL_CheckBox.Checked = True
+                    Click(Main.Connect_Btn)
+                    standin.Type("0001 1,234.5, 7")
+                    Dim grid As DataGridView = Main.DataGridView2
+                    WaitFor(Function() grid.RowCount > 1 AndAlso grid(3, 1).Value IsNot Nothing)
+                    Assert.Matches("^\d\d:\d\d:\d\d$", grid(1, 1).Value.ToString)
+                    Assert.Equal({"1,234,5", " 7"}, Cells(grid, 1).Skip(2).Take(2))
+                End Sub)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ConnectGreysAndNamesTheUnitThatDoesNotAnswer()
         Using standin As New ModuleStandIn(2)
             standin.Type("OFF 0002")

@@ -197,6 +197,21 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub ClosingWithUnsavedReadingsOffersToSaveThem()
+        Dim file As String = Path.Combine(Path.GetTempPath, Path.GetRandomFileName & ".csv")
+        Run(Sub()
+                StartProgram("none", Unit("Scale A", 1))
+                FillData("Scale A")
+                Answer = DialogResult.Yes
+                TypedFileName = file
+                Assert.False(CloseDialogDataMain(New FormClosingEventArgs(CloseReason.UserClosing, False)))
+                Assert.Equal({"Will you save this Data ?"}, Said)
+                Assert.Equal({",Scale A", "1,12.34"}, IO.File.ReadAllLines(file))
+                Assert.Equal(Path.GetFileName(file), Main.FileName.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub The9900thReadingOfAUnitOpensTheWarningWithItsName()
         Using standin As New ModuleStandIn(1)
             Run(Sub()
