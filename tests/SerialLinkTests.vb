@@ -81,6 +81,8 @@ Public Class SerialLinkTests
                     Assert.True(g_NetWork_On)
                     Assert.True(Main.Test_Btn.Enabled)
                     Assert.True(g_DataCollection)
+                    Dim grid As DataGridView = Main.DataGridView2
+                    WaitFor(Function() grid.RowCount > 1 AndAlso Cells(grid, 1).Contains("+00012.34"))
                 End Sub)
             Assert.Contains("ATNETRECOVER", standin.Received)
         End Using

@@ -61,14 +61,15 @@ Module WirelessModule
                 Send("OK")
                 Later(1000, Units.Select(Function(u) "EJOINED " & u.LongAddress & " " & u.ShortAddress & " " & Channel.ToString("X2") & " 40").ToArray)
             Case "ATTXDATAU"
-                ' ATTXDATAU 0 0 <short address> <length> <data>
-                Dim u As Unit = Find(word(3))
+                ' ATTXDATAU 0 0 <short address> <length> <data>. The send has no acknowledgement, so
+                ' the module takes it for a unit that joined, even one that is switched off.
+                Dim u As Unit = Units.FirstOrDefault(Function(j) j.ShortAddress = word(3))
                 If u Is Nothing Then
                     Send("FAIL ER")
                 Else
                     Dim data As String = String.Join(" ", word.Skip(5))
                     Send("OK")
-                    Later(150, {Reading(u, If(data <> "" AndAlso Char.IsDigit(data.Last), data.Last, "_"c), Nothing)})
+                    If u.IsOn Then Later(150, {Reading(u, If(data <> "" AndAlso Char.IsDigit(data.Last), data.Last, "_"c), Nothing)})
                 End If
             Case "ATTXEACK"
                 Send(If(Find(word(1)) Is Nothing, "FAIL ER", "OK"))
