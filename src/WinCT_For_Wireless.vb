@@ -2265,13 +2265,14 @@ Public Class WinCT_For_Wireless
                     System.Windows.Forms.Application.DoEvents()
                 Loop Until m_Err OrElse m_Rx_OK_Flg = True OrElse System.Environment.TickCount - Send_Time > g_TimeOut
 
-                ' A reply within g_TimeOut jumps to JMP. A timed-out attempt, or FAIL ER on the
-                ' last attempt, records the unit as left. Both paths copy the record back into
-                ' g_RouterData, so a left unit keeps its entry and is only flagged as not alive.
+                ' An earlier attempt, or a reply within g_TimeOut, jumps to JMP. The last attempt,
+                ' timed out or answered FAIL ER, records the unit as left, once. Both paths copy the
+                ' record back into g_RouterData, so a left unit keeps its entry and is only flagged
+                ' as not alive.
                 If Retry_Serios = RetryCnt AndAlso m_Err = True Then
 
 
-                ElseIf System.Environment.TickCount - Send_Time <= g_TimeOut Then
+                ElseIf Retry_Serios < RetryCnt OrElse System.Environment.TickCount - Send_Time <= g_TimeOut Then
 
                     GoTo JMP
 

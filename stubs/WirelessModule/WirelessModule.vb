@@ -72,7 +72,15 @@ Module WirelessModule
                     If u.IsOn Then Later(150, {Reading(u, If(data <> "" AndAlso Char.IsDigit(data.Last), data.Last, "_"c), Nothing)})
                 End If
             Case "ATTXEACK"
-                Send(If(Find(word(1)) Is Nothing, "FAIL ER", "OK"))
+                ' A unit that joined but is switched off never acknowledges: the module gives up
+                ' after 1.5 s, longer than the program waits, and then answers FAIL ER.
+                If Find(word(1)) IsNot Nothing Then
+                    Send("OK")
+                ElseIf Units.Any(Function(u) u.ShortAddress = word(1)) Then
+                    Later(1500, {"FAIL ER"})
+                Else
+                    Send("FAIL ER")
+                End If
             Case "ATNETRECOVER"
                 ' The recovery ends with a second OK.
                 Send("OK")
