@@ -126,6 +126,8 @@ Public Class Config
 
             End If
         Next
+        ' Without a selected data row there is nothing to delete.
+        If Index = 0 Then Exit Sub
 
         '******* DataGridView1の該当する部分を削除
         結果 = MessageBox.Show("Will you Delete" & Chr(34) & MacAddress & Chr(34) & "?", _
@@ -136,6 +138,13 @@ Public Class Config
 
         If 結果 = Windows.Forms.DialogResult.Yes Then
 
+            ' The unit stays listed when the module could not be told to let it leave.
+            g_RS232C.WriteLine("ATLEAVE " & MacAddress2)
+            If Err.Number <> 0 Then
+                MsgBox("SerialPort be Open or it doesn't exist ", MsgBoxStyle.Critical, "SerialPort Error")
+                Exit Sub
+            End If
+
             ' Grid row R is data entry R - 1 because of the header row.
             Call g_RouterData.RemoveAt(Index - 1)
             ' The grid reached through WinCT_For_Wireless has no header row, so it uses the data
@@ -143,8 +152,6 @@ Public Class Config
             Call WinCT_For_Wireless.DataGridView1.Rows.RemoveAt(Index - 1)
 
             Call DataGridView1.Rows.RemoveAt(Index)
-
-            g_RS232C.WriteLine("ATLEAVE " & MacAddress2)
 
             Call g_RouterTog_DGV1ListData("All", 0)
 

@@ -381,9 +381,9 @@ Public Class ConfigProperty
                     End If
                     Set1Set2 = False
 
-                ' Characters 0 to 31 are shown as two hex digits in angle brackets: 13 becomes
-                ' "<0D>", from Hex(&H100 + 13) = "10D".
-                Case Chr(0) To Chr(31)
+                ' Characters 0 to 31 but the tab, which is a separator, are shown as two hex
+                ' digits in angle brackets: 13 becomes "<0D>", from Hex(&H100 + 13) = "10D".
+                Case Chr(0) To Chr(8), Chr(10) To Chr(31)
                     p = p + "<" & CRight(Hex(&H100 + Asc(CLeft(WeightSTX, 1))), 2) & ">"
 
                     'その他文字[単位]は[Set1,Set2]無し

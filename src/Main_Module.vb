@@ -68,16 +68,16 @@ Module Main_Module
             If queryObj.Name.Contains(keyString) = True Then
                 '見つかった場合
                 If RetStr <> "" Then RetStr = RetStr & vbCrLf
-                RetStr = RetStr & queryObj.Name
+                ' Drops the first 22 characters and the last one of each name. A 30-character name
+                ' gives characters 23 to 29; a name shorter than 23 characters throws. Several
+                ' matches give one port a line.
+                RetStr = RetStr & queryObj.Name.Substring(22, queryObj.Name.Length - 23)
             End If
         Next
         With RetStr
             'トリムしてからReturn
             If RetStr = "" Then Return ""
-            ' Drops the first 22 characters and the last one. A 30-character name gives characters
-            ' 23 to 29. A result shorter than 23 characters throws, and with several matches the
-            ' cut applies to the joined text.
-            Return RetStr.Substring(22, RetStr.Length - 23)
+            Return RetStr
         End With
     End Function
 
@@ -323,7 +323,15 @@ Module Main_Module
                 Dim TextLines() As String = g_RouterData.ToArray
                 ' A Shift_JIS file written here must be read back with g_enc. Otherwise the
                 ' comparison in CloseDialogMain sees every non-ASCII line as changed.
+                Err.Clear()
                 System.IO.File.WriteAllLines(g_ConfigPass, TextLines, g_enc)
+                ' A file that could not be written is reported and keeps the window open, with the
+                ' snapshot as it was, so the changes are offered again.
+                If Err.Number <> 0 Then
+                    MsgBox(Err.Description, MsgBoxStyle.Critical, g_WindTitle)
+                    e.Cancel = True
+                    Return True
+                End If
 
                 ' The snapshot is refreshed so the next close does not ask again for the data just
                 ' saved.
@@ -358,7 +366,13 @@ Module Main_Module
                         g_RS232C.WriteLine("ATSTRPERDATA")
 
                         Dim TextLines() As String = g_RouterData.ToArray
+                        Err.Clear()
                         System.IO.File.WriteAllLines(g_ConfigPass, TextLines, g_enc)
+                        If Err.Number <> 0 Then
+                            MsgBox(Err.Description, MsgBoxStyle.Critical, g_WindTitle)
+                            e.Cancel = True
+                            Return True
+                        End If
 
                         '現在のConigData記録の保持
                         g_StartUpRouterData.Clear()
@@ -388,7 +402,9 @@ Module Main_Module
 
         '現在のConfigFileの記録の保持
 
-        Dim Config_File_Data() As String = System.IO.File.ReadAllLines(g_ConfigPass, g_enc)
+        ' No file yet, as before the first save, counts as no units.
+        Dim Config_File_Data() As String = {}
+        If System.IO.File.Exists(g_ConfigPass) Then Config_File_Data = System.IO.File.ReadAllLines(g_ConfigPass, g_enc)
         Dim StartUpRouterData As New List(Of String)
         StartUpRouterData.AddRange(Config_File_Data)
 
@@ -470,9 +486,11 @@ Module Main_Module
                     Call WinCT_For_Wireless.SaveCsv(DS.FileName)
                     ' The box keeps only the file name, without its folder.
                     WinCT_For_Wireless.FileName.Text = System.IO.Path.GetFileName(DS.FileName)
+                Else
+                    ' A dismissed save dialog keeps the window open with the data unsaved.
+                    e.Cancel = True
+                    Return True
                 End If
-                ' e.Cancel is not set here, so the close goes ahead even when the save dialog is
-                ' dismissed.
                 Return False
 
             ElseIf result = DialogResult.No Then

@@ -286,11 +286,11 @@ Public Structure Memory_Info
     ''' <summary>
     ''' This matches a record against a ShortAddress string. For example, Equals("1234") is True
     ''' when ShortAddress is "1234". Nothing or "" converts to an empty string and always gives
-    ''' False, so a record with no address never matches. obj goes through CStr, so a boxed
-    ''' Memory_Info is not compared field by field.
+    ''' False, so a record with no address never matches. A boxed Memory_Info is matched by its
+    ''' ShortAddress, not field by field.
     ''' </summary>
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
-        Dim TmpStr As String = CStr(obj)
+        Dim TmpStr As String = If(TypeOf obj Is Memory_Info, CType(obj, Memory_Info).ShortAddress, CStr(obj))
         If TmpStr = "" Then
             Return False
         End If

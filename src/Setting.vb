@@ -69,10 +69,11 @@ Public Class Setting
 
     Private Sub PAN_ID_Box_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles PAN_ID_Box.LostFocus
         ' Padding to four characters makes the text comparison follow hex order. For example, "1A"
-        ' becomes "001A" and passes, while "0" becomes "0000" and is reset to 0001.
+        ' becomes "001A" and passes, while "0" becomes "0000" and "1G" is no hex; both are reset
+        ' to 0001.
         PAN_ID_Box.Text = PAN_ID_Box.Text.PadLeft(4, "0"c)
 
-        If PAN_ID_Box.Text >= "0001" And PAN_ID_Box.Text <= "FFF0" Then
+        If PAN_ID_Box.Text >= "0001" And PAN_ID_Box.Text <= "FFF0" And Not PAN_ID_Box.Text Like "*[!0-9A-Fa-f]*" Then
             Return
         End If
         PAN_ID_Box.Text = "0001"

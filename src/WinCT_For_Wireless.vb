@@ -161,6 +161,11 @@ Public Class WinCT_For_Wireless
 
         CloseDialogMain(e)
 
+        ' A data or config file that could not be written is reported and keeps the window open.
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, g_WindTitle)
+            e.Cancel = True
+        End If
         If e.Cancel = True Then
             Exit Sub
         End If
@@ -415,9 +420,10 @@ Public Class WinCT_For_Wireless
     'ネットワーク作成
     Public Function NetWork_Making() As Boolean
 
-        ' Returns False when all steps ran, and True when the Setting form was closed or a port
-        ' exception occurred. Each step sends its command up to twice and waits, with no time
-        ' limit, for OK or FAIL ER. After two errors it still moves on to the next step.
+        ' Returns False when all steps ran, and True when the setting is invalid, the Setting form
+        ' was closed or a port exception occurred. Each step sends its command up to twice and
+        ' waits, with no time limit, for OK or FAIL ER. After two errors it still moves on to the
+        ' next step.
         Setting.Channel_Box.Enabled = False
         Setting.PAN_ID_Box.Enabled = False
         Setting.ProgressBar.Visible = True
@@ -427,12 +433,15 @@ Public Class WinCT_For_Wireless
 
         'ネットワーク作成処理
         '1.設定がおかしくないか確認
-        If (Setting.Channel_Box.Text >= "11" And Setting.Channel_Box.Text <= "26") Or (Setting.PAN_ID_Box.Text >= "0001" And Setting.PAN_ID_Box.Text <= "FFF0") Then
+        If (Setting.Channel_Box.Text >= "11" And Setting.Channel_Box.Text <= "26") And (Setting.PAN_ID_Box.Text >= "0001" And Setting.PAN_ID_Box.Text <= "FFF0" And Not Setting.PAN_ID_Box.Text Like "*[!0-9A-Fa-f]*") Then
 
         Else
             MsgBox("SettingError", MsgBoxStyle.Critical, "SerialPort Error")
-
-            Return False
+            ' The boxes are enabled again so that the setting can be corrected.
+            Setting.ProgressBar.Visible = False
+            Setting.Channel_Box.Enabled = True
+            Setting.PAN_ID_Box.Enabled = True
+            Return True
         End If
 
         '接続設定
@@ -574,6 +583,8 @@ Public Class WinCT_For_Wireless
         Catch ex As Exception
             MsgBox("Recive TimeOutError ", MsgBoxStyle.Critical, "SerialPort Error")
             Setting.ProgressBar.Visible = False
+            Setting.Channel_Box.Enabled = True
+            Setting.PAN_ID_Box.Enabled = True
             Return True
         End Try
 
@@ -1051,7 +1062,8 @@ Public Class WinCT_For_Wireless
                     End If
                     Decimal_Flag = False
 
-                Case Chr(0) To Chr(31)
+                Case Chr(0) To Chr(8), Chr(10) To Chr(31)
+                    ' Control characters but the tab, a separator, are shown as "<0D>" and so on.
                     '離調整区分区文字
                     Tmp_Text = Tmp_Text & "<" & CRight(Hex(256 + Asc(CLeft(RxData, 1))), 2) & ">"
 
@@ -2064,7 +2076,13 @@ Public Class WinCT_For_Wireless
         g_RS232C.WriteLine("ATSTRPERDATA")
 
         Dim k() As String = g_RouterData.ToArray
+        Err.Clear()
         File.WriteAllLines(g_ConfigPass, k, g_enc)
+        ' A file that could not be written is reported instead of the success message.
+        If Err.Number <> 0 Then
+            MsgBox(Err.Description, MsgBoxStyle.Critical, g_WindTitle)
+            Exit Sub
+        End If
 
         '起動時の設定に復旧
         g_StartUpRouterData.Clear()

@@ -22,7 +22,8 @@ Friend Module Harness
     ''' </summary>
     Public Answer As DialogResult = DialogResult.OK
     ''' <summary>
-    ''' The file name typed into the next open or save dialog, which is then confirmed.
+    ''' The file name typed into the next open or save dialog, which is then confirmed; Nothing
+    ''' dismisses the dialog.
     ''' </summary>
     Public TypedFileName As String
 
@@ -76,7 +77,8 @@ Friend Module Harness
                     Dim dialog As Object = f.GetType.GetField("owner", Hidden).GetValue(f)
                     Dim box As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog)
                     box.Text = TypedFileName
-                    CType(GetType(FileDialog).GetField("openSaveButton", Hidden).GetValue(dialog), Button).PerformClick()
+                    Dim button As String = If(TypedFileName Is Nothing, "cancelButton", "openSaveButton")
+                    CType(GetType(FileDialog).GetField(button, Hidden).GetValue(dialog), Button).PerformClick()
             End Select
         Next
     End Sub
@@ -149,6 +151,7 @@ Friend Module Harness
         g_Send_Start = False
         g_ReadDataCnt = 0
         g_PropertyInit = ""
+        g_ConfigPass = Beside("Config.ini")
         Said.Clear()
         Answer = DialogResult.OK
 

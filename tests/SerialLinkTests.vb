@@ -12,7 +12,15 @@ Public Class SerialLinkTests
                     Dim setting As Setting = My.MyProject.Forms.Setting
                     InModal(setting, Sub() Click(Main.OpenToolStripMenuItem2),
                             Sub()
+                                setting.PAN_ID_Box.Text = "1G"
+                                Raise(setting.PAN_ID_Box, "OnLostFocus", EventArgs.Empty)
+                                Assert.Equal("0001", setting.PAN_ID_Box.Text)
                                 setting.Channel_Box.Text = "12"
+                                setting.PAN_ID_Box.Text = "FFFF"
+                                Click(setting.Setting_Start_Btn)
+                                Assert.Equal({"SettingError"}, Said)
+                                Assert.False(g_NetWork_On)
+                                Assert.True(setting.PAN_ID_Box.Enabled)
                                 setting.PAN_ID_Box.Text = "00A1"
                                 Click(setting.Setting_Start_Btn)
                                 Assert.True(g_NetWork_On)
@@ -28,6 +36,7 @@ Public Class SerialLinkTests
                     Assert.Equal({"No.1,00A1,12,0013A2-0040-000001,0001,Q,:,;,111100000,1,1,1"}, File.ReadAllLines(Beside("Config.ini")))
                 End Sub)
             Assert.Contains("ATSTARTPAN C 00A1", standin.Received)
+            Assert.Equal(1, standin.Received.Count(Function(l) l.StartsWith("ATSTARTPAN")))
         End Using
     End Sub
 
@@ -51,17 +60,17 @@ Public Class SerialLinkTests
     End Sub
 
     <Fact>
-    Public Sub AReadingIsSplitAfterItsTimeWithDigitGroupsAndTheDecimalComma()
+    Public Sub AReadingIsSplitAfterItsTimeWithDigitGroupsTheDecimalCommaAndTabs()
         Using standin As New ModuleStandIn(1)
             Run(Sub()
-                    StartProgram(standin.Port, Unit("Scale A", 1, "110000011"))
+                    StartProgram(standin.Port, Unit("Scale A", 1, "010100011"))
                     Main.ALL_CheckBox.Checked = True
                     Click(Main.Connect_Btn)
-                    standin.Type("0001 1,234.5, 7")
+                    standin.Type("0001 1,234.5, 7" & vbTab & "8")
                     Dim grid As DataGridView = Main.DataGridView2
                     WaitFor(Function() grid.RowCount > 1 AndAlso grid(3, 1).Value IsNot Nothing)
                     Assert.Matches("^\d\d:\d\d:\d\d$", grid(1, 1).Value.ToString)
-                    Assert.Equal({"1,234,5", " 7"}, Cells(grid, 1).Skip(2).Take(2))
+                    Assert.Equal({"1,234,5", " 7", "8"}, Cells(grid, 1).Skip(2))
                 End Sub)
         End Using
     End Sub

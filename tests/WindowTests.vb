@@ -58,11 +58,21 @@ Public Class WindowTests
         Using standin As New ModuleStandIn(2)
             Run(Sub()
                     StartProgram(standin.Port, Unit("Scale A", 1), Unit("Scale B", 2))
-                    Click(Main.Connect_Btn)
-                    Click(Main.Connect_Btn)
                     OpenConfigAt(1)
                     WaitFor(Function() Config.Delete_Btn.Enabled)
                     Answer = DialogResult.Yes
+                    Click(Config.Delete_Btn)
+                    Config.DataGridView1.ClearSelection()
+                    Click(Config.Delete_Btn)
+                    Assert.Equal({"Will you Delete""Scale A""?", "SerialPort be Open or it doesn't exist "}, Said)
+                    Assert.Equal(3, Config.DataGridView1.RowCount)
+                    Assert.Equal(2, g_RouterData.Count)
+                    Config.Close()
+
+                    Click(Main.Connect_Btn)
+                    Click(Main.Connect_Btn)
+                    OpenConfigAt(1)
+                    Said.Clear()
                     Click(Config.Delete_Btn)
                     Assert.Equal({"Will you Delete""Scale A""?"}, Said)
                     Assert.Equal(1, g_RouterData.Count)
@@ -96,10 +106,13 @@ Public Class WindowTests
                             Assert.Equal({"", "ST", "+00012,34", "  g"}, Cells(dialog.DataGridView1, 1))
                             Assert.Equal("Tank 2", dialog.DataGridView1(1, 0).Value)
                             Assert.Equal("40", dialog.RSSI_Label.Text)
+                            dialog.Tab_Check.Checked = True
+                            dialog.Separate("ST" & vbTab & "+00012.34  g", "40")
+                            Assert.Equal({"", "ST", "+00012,34", "  g"}, Cells(dialog.DataGridView1, 1))
                             Click(dialog.OK_Btn)
                         End Sub)
-                Assert.Equal("Tank 2,0001,11,0013A2-0040-000002,0002,U,:,;,110010001,1,5,1", g_RouterData(1))
-                Assert.Equal({"2", "Tank 2", "0013A2-0040-000002", "U", "Unit Comma   : "}, Cells(Config.DataGridView1, 2))
+                Assert.Equal("Tank 2,0001,11,0013A2-0040-000002,0002,U,:,;,110110001,1,5,1", g_RouterData(1))
+                Assert.Equal({"2", "Tank 2", "0013A2-0040-000002", "U", "Unit Comma  Tab : "}, Cells(Config.DataGridView1, 2))
                 Assert.Equal("Tank 2", Main.DataGridView1(1, 1).Value)
             End Sub)
     End Sub
@@ -193,6 +206,19 @@ Public Class WindowTests
                 Assert.True(CloseDialogMain(e))
                 Assert.True(e.Cancel)
                 Assert.Equal({"Will you Save Config Data ?"}, Said)
+
+                ' A config file that can't be written: each save says so and nothing closes.
+                g_ConfigPass = Beside(Path.Combine("no-such-folder", "Config.ini"))
+                Answer = DialogResult.Yes
+                e.Cancel = False
+                Assert.True(CloseDialog(e))
+                Assert.True(e.Cancel)
+                Click(Main.SaveConfigToolStripMenuItem)
+                Main.Close()
+                Assert.True(Main.Visible)
+                Dim failed As String = "Could not find a part of the path """ & g_ConfigPass & """."
+                Assert.Equal({"Will you Save Config Data ?", "Will you Save Config Data ?", failed, failed, "Will you Save Config Data ?", failed}, Said)
+                Assert.StartsWith("Scale B,", g_StartUpRouterData(1))
             End Sub)
     End Sub
 
@@ -203,9 +229,13 @@ Public Class WindowTests
                 StartProgram("none", Unit("Scale A", 1))
                 FillData("Scale A")
                 Answer = DialogResult.Yes
+                TypedFileName = Nothing
+                Dim e As New FormClosingEventArgs(CloseReason.UserClosing, False)
+                Assert.True(CloseDialogDataMain(e))
+                Assert.True(e.Cancel)
                 TypedFileName = file
                 Assert.False(CloseDialogDataMain(New FormClosingEventArgs(CloseReason.UserClosing, False)))
-                Assert.Equal({"Will you save this Data ?"}, Said)
+                Assert.Equal({"Will you save this Data ?", "Will you save this Data ?"}, Said)
                 Assert.Equal({",Scale A", "1,12.34"}, IO.File.ReadAllLines(file))
                 Assert.Equal(Path.GetFileName(file), Main.FileName.Text)
             End Sub)
