@@ -65,14 +65,25 @@ Friend Module Harness
         Next
     End Sub
 
+    ''' <summary>
+    ''' Message boxes answered; each is disposed once closed, as Mono leaves it to a finalizer that
+    ''' fails at exit when its owner is finalized first.
+    ''' </summary>
+    Private ReadOnly Answered As New List(Of Form)
+
     Private Sub AnswerBoxes(ByVal sender As Object, ByVal e As EventArgs)
         Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        For Each box As Form In Answered.Where(Function(f) Not f.Visible).ToList
+            box.Dispose()
+            Answered.Remove(box)
+        Next
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList
             If Not f.Visible Then Continue For
             Select Case f.GetType.Name
                 Case "MessageBoxForm"
                     Said.Add(CStr(f.GetType.GetField("msgbox_text", Hidden).GetValue(f)))
                     f.DialogResult = Answer
+                    Answered.Add(f)
                 Case "DialogForm"
                     Dim dialog As Object = f.GetType.GetField("owner", Hidden).GetValue(f)
                     Dim box As ComboBox = GetType(FileDialog).GetField("fileNameComboBox", Hidden).GetValue(dialog)
