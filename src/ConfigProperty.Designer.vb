@@ -46,8 +46,8 @@ Partial Class ConfigProperty
         Me.Comma_Check = New System.Windows.Forms.CheckBox()
         Me.Unit_Check = New System.Windows.Forms.CheckBox()
         Me.Decimal_Point_Group = New System.Windows.Forms.GroupBox()
-        Me.Camma_Radio = New System.Windows.Forms.RadioButton()
         Me.Comma_Radio = New System.Windows.Forms.RadioButton()
+        Me.Period_Radio = New System.Windows.Forms.RadioButton()
         Me.Data_Format_Group = New System.Windows.Forms.GroupBox()
         Me.Time_Check = New System.Windows.Forms.CheckBox()
         Me.Date_Check = New System.Windows.Forms.CheckBox()
@@ -308,8 +308,8 @@ Partial Class ConfigProperty
         '
         'Decimal_Point_Group
         '
-        Me.Decimal_Point_Group.Controls.Add(Me.Camma_Radio)
         Me.Decimal_Point_Group.Controls.Add(Me.Comma_Radio)
+        Me.Decimal_Point_Group.Controls.Add(Me.Period_Radio)
         Me.Decimal_Point_Group.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.Decimal_Point_Group.Location = New System.Drawing.Point(364, 88)
         Me.Decimal_Point_Group.Name = "Decimal_Point_Group"
@@ -318,27 +318,27 @@ Partial Class ConfigProperty
         Me.Decimal_Point_Group.TabStop = False
         Me.Decimal_Point_Group.Text = "Decimal Point"
         '
-        'Camma_Radio
-        '
-        Me.Camma_Radio.AutoSize = True
-        Me.Camma_Radio.Location = New System.Drawing.Point(80, 21)
-        Me.Camma_Radio.Name = "Camma_Radio"
-        Me.Camma_Radio.Size = New System.Drawing.Size(36, 20)
-        Me.Camma_Radio.TabIndex = 1
-        Me.Camma_Radio.TabStop = True
-        Me.Camma_Radio.Text = "，"
-        Me.Camma_Radio.UseVisualStyleBackColor = True
-        '
         'Comma_Radio
         '
         Me.Comma_Radio.AutoSize = True
-        Me.Comma_Radio.Location = New System.Drawing.Point(23, 21)
+        Me.Comma_Radio.Location = New System.Drawing.Point(80, 21)
         Me.Comma_Radio.Name = "Comma_Radio"
         Me.Comma_Radio.Size = New System.Drawing.Size(36, 20)
-        Me.Comma_Radio.TabIndex = 0
+        Me.Comma_Radio.TabIndex = 1
         Me.Comma_Radio.TabStop = True
-        Me.Comma_Radio.Text = "．"
+        Me.Comma_Radio.Text = "，"
         Me.Comma_Radio.UseVisualStyleBackColor = True
+        '
+        'Period_Radio
+        '
+        Me.Period_Radio.AutoSize = True
+        Me.Period_Radio.Location = New System.Drawing.Point(23, 21)
+        Me.Period_Radio.Name = "Period_Radio"
+        Me.Period_Radio.Size = New System.Drawing.Size(36, 20)
+        Me.Period_Radio.TabIndex = 0
+        Me.Period_Radio.TabStop = True
+        Me.Period_Radio.Text = "．"
+        Me.Period_Radio.UseVisualStyleBackColor = True
         '
         'Data_Format_Group
         '
@@ -579,8 +579,8 @@ Partial Class ConfigProperty
     Friend WithEvents Set1_Check As System.Windows.Forms.CheckBox
     Friend WithEvents Tab_Check As System.Windows.Forms.CheckBox
     Friend WithEvents Decimal_Point_Group As System.Windows.Forms.GroupBox
-    Friend WithEvents Camma_Radio As System.Windows.Forms.RadioButton
     Friend WithEvents Comma_Radio As System.Windows.Forms.RadioButton
+    Friend WithEvents Period_Radio As System.Windows.Forms.RadioButton
     Friend WithEvents Data_Format_Group As System.Windows.Forms.GroupBox
     Friend WithEvents Time_Check As System.Windows.Forms.CheckBox
     Friend WithEvents Date_Check As System.Windows.Forms.CheckBox

@@ -69,13 +69,13 @@ Public Class ConfigProperty
         Set1_Check.CheckState = g_DGV1ListData(SelectNo).Set1有無
         Set2_Check.CheckState = g_DGV1ListData(SelectNo).Set2有無
 
-        ' Desimal_Point 1 means the comma mark (Camma_Radio); any other value means the period.
+        ' Desimal_Point 1 means the comma mark (Comma_Radio); any other value means the period.
         If g_DGV1ListData(SelectNo).Desimal_Point = 1 Then
-            Camma_Radio.Checked = True
-            Comma_Radio.Checked = False
-        Else
-            Camma_Radio.Checked = False
             Comma_Radio.Checked = True
+            Period_Radio.Checked = False
+        Else
+            Comma_Radio.Checked = False
+            Period_Radio.Checked = True
         End If
 
         Date_Check.CheckState = g_DGV1ListData(SelectNo).Date有無
@@ -161,7 +161,7 @@ Public Class ConfigProperty
         g_DGV1ListData(SelectNo).Set1有無 = Set1_Check.CheckState
         g_DGV1ListData(SelectNo).Set2有無 = Set2_Check.CheckState
 
-        If Comma_Radio.Checked = False Then
+        If Period_Radio.Checked = False Then
             g_DGV1ListData(SelectNo).Desimal_Point = 1
         Else
             g_DGV1ListData(SelectNo).Desimal_Point = 0
@@ -351,7 +351,7 @@ Public Class ConfigProperty
                         Sepa(j, p)
                         p = ""
                     Else
-                        If Camma_Radio.Checked = True Then
+                        If Comma_Radio.Checked = True Then
                             p = p & ","
                         Else
                             p = p & "."
@@ -367,7 +367,7 @@ Public Class ConfigProperty
                         ' With the period decimal mark, a comma between two digits is kept as a
                         ' thousands mark: "1,234" stays one field. Any other active comma ends the
                         ' field.
-                        If Comma_Radio.Checked = True And "0" <= CRight(p, 1) And CRight(p, 1) <= "9" And "0" <= Mid(WeightSTX, 2, 1) And Mid(WeightSTX, 2, 1) <= "9" Then
+                        If Period_Radio.Checked = True And "0" <= CRight(p, 1) And CRight(p, 1) <= "9" And "0" <= Mid(WeightSTX, 2, 1) And Mid(WeightSTX, 2, 1) <= "9" Then
                             p = p & CLeft(WeightSTX, 1)
                         Else
                             Sepa(j, p)
@@ -546,7 +546,7 @@ Public Class ConfigProperty
 
     End Sub
 
-    Private Sub Comma_Radio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Comma_Radio.CheckedChanged
+    Private Sub Period_Radio_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Period_Radio.CheckedChanged
         Separate("", m_RSSI)
 
     End Sub

@@ -100,7 +100,7 @@ Public Class WindowTests
                             dialog.Command_Txt.Text = "U"
                             dialog.Space_Check.Checked = False
                             dialog.Set1_Check.Checked = True
-                            dialog.Camma_Radio.Checked = True
+                            dialog.Comma_Radio.Checked = True
                             dialog.Interval_Txt.Text = "5"
                             dialog.Separate("ST,+00012.34  g", "40")
                             Assert.Equal({"", "ST", "+00012,34", "  g"}, Cells(dialog.DataGridView1, 1))
