@@ -102,8 +102,8 @@ Public Class Config
 
         Dim R As DataGridViewRow
         Dim Index As Integer
+        Dim UnitName As String = ""
         Dim MacAddress As String = ""
-        Dim MacAddress2 As String = ""
         Dim List() As String
         Dim 結果 As System.Windows.Forms.DialogResult
 
@@ -121,8 +121,8 @@ Public Class Config
                 Index = R.Index
 
                 'MACアドレスを取得
-                MacAddress = List(0)
-                MacAddress2 = List(3)
+                UnitName = List(0)
+                MacAddress = List(3)
 
             End If
         Next
@@ -130,7 +130,7 @@ Public Class Config
         If Index = 0 Then Exit Sub
 
         '******* DataGridView1の該当する部分を削除
-        結果 = MessageBox.Show("Will you Delete" & Chr(34) & MacAddress & Chr(34) & "?", _
+        結果 = MessageBox.Show("Will you Delete" & Chr(34) & UnitName & Chr(34) & "?", _
                                     "WinCT for Wireless", _
                                    MessageBoxButtons.YesNo, _
                                    MessageBoxIcon.Question, _
@@ -139,7 +139,7 @@ Public Class Config
         If 結果 = Windows.Forms.DialogResult.Yes Then
 
             ' The unit stays listed when the module could not be told to let it leave.
-            g_RS232C.WriteLine("ATLEAVE " & MacAddress2)
+            g_RS232C.WriteLine("ATLEAVE " & MacAddress)
             If Err.Number <> 0 Then
                 MsgBox("SerialPort be Open or it doesn't exist ", MsgBoxStyle.Critical, "SerialPort Error")
                 Exit Sub

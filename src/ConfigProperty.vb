@@ -3,7 +3,7 @@ Public Class ConfigProperty
     '行数の記憶用変数
     Private m_SelectRow As Integer
     Private m_MemoryWeight As String = ""
-    Private m_NowYear As String = ""
+    Private m_NowDate As String = ""
     Private m_NowTime As String = ""
     Private m_RSSI As String = ""
 
@@ -12,7 +12,7 @@ Public Class ConfigProperty
     Private Sub ConfigProperty_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
 
-        Dim obj As DataGridViewRow
+        Dim R As DataGridViewRow
         Dim i As Integer
         Dim k As Integer
         Dim Column_count As Integer
@@ -20,7 +20,7 @@ Public Class ConfigProperty
         '常に前回データを手動で消去する
         Me.m_MemoryWeight = ""
         Me.m_RSSI = ""
-        Me.m_NowYear = ""
+        Me.m_NowDate = ""
 
         If Not g_Short_AddressDisp Then
             Label5.Visible = False
@@ -47,8 +47,8 @@ Public Class ConfigProperty
             Case Else
 
                 ' The last selected row wins.
-                For Each obj In Config.DataGridView1.SelectedRows
-                    m_SelectRow = obj.Index
+                For Each R In Config.DataGridView1.SelectedRows
+                    m_SelectRow = R.Index
                 Next
         End Select
 
@@ -139,7 +139,7 @@ Public Class ConfigProperty
 
     Private Sub Canncel_Btn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Canncel_Btn.Click
         ' Clearing the stamp stops a later empty-string redraw from showing the old reading.
-        Me.m_NowYear = ""
+        Me.m_NowDate = ""
         Me.Close()
 
     End Sub
@@ -240,19 +240,19 @@ Public Class ConfigProperty
     ''' </summary>
     Public Sub Separate(ByVal Weight As String, ByVal RSSI As String)
 
-        Dim NowYear As Date
-        Dim p As String = ""
+        Dim NowDate As Date
+        Dim Tmp_Text As String = ""
         Dim j As Integer
 
-        Dim Set1Set2 As Boolean
+        Dim Decimal_Flag As Boolean
 
         Dim WeightSTX As String
 
         j = 1
         WeightSTX = ""
-        Set1Set2 = False
+        Decimal_Flag = False
 
-        NowYear = DateTime.Now
+        NowDate = DateTime.Now
 
         ' A non-empty reading is stamped and remembered. An empty one redraws the last remembered
         ' reading with the current settings, so every checkbox and radio change can call this with
@@ -261,15 +261,15 @@ Public Class ConfigProperty
 
             WeightSTX = Weight
 
-            Me.m_NowYear = NowYear.ToString("yyyy-MM-dd")
-            Me.m_NowTime = NowYear.ToString("HH:mm:ss")
+            Me.m_NowDate = NowDate.ToString("yyyy-MM-dd")
+            Me.m_NowTime = NowDate.ToString("HH:mm:ss")
             Me.m_MemoryWeight = Weight
             Me.m_RSSI = RSSI
             Me.RSSI_Label.Text = Me.m_RSSI
 
         Else
             ' Nothing has been received yet, so there is nothing to redraw.
-            If Me.m_NowYear = "" Then
+            If Me.m_NowDate = "" Then
                 Exit Sub
 
             End If
@@ -299,7 +299,7 @@ Public Class ConfigProperty
 
         ' Date and time come first, ahead of the reading's fields, in this order.
         If Me.Date_Check.CheckState = CheckState.Checked Then
-            Sepa(j, Me.m_NowYear)
+            Sepa(j, Me.m_NowDate)
         End If
 
         If Me.Time_Check.CheckState = CheckState.Checked Then
@@ -312,33 +312,33 @@ Public Class ConfigProperty
                 Case "0", "1", "2", "3", "4", "5", "6", "7", "8", "9", "+", "-"
                     ' Marks that a number is in progress, so that with Unit checked the first unit
                     ' character after it starts a new column.
-                    Set1Set2 = True
+                    Decimal_Flag = True
                     Select Case CLeft(WeightSTX, 1)
                         ' Set1 is tested before Set2, so if both boxes hold the same character,
                         ' Set1's checkbox decides.
                         Case Set1_Txt.Text
 
                             If Set1_Check.CheckState = CheckState.Checked Then
-                                Sepa(j, p)
-                                p = ""
+                                Sepa(j, Tmp_Text)
+                                Tmp_Text = ""
 
                             Else
-                                p = p + CLeft(WeightSTX, 1)
+                                Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                             End If
 
                         Case Set2_Txt.Text
 
                             If Set2_Check.CheckState = CheckState.Checked Then
-                                Sepa(j, p)
-                                p = ""
+                                Sepa(j, Tmp_Text)
+                                Tmp_Text = ""
 
                             Else
-                                p = p + CLeft(WeightSTX, 1)
+                                Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
 
                             End If
 
                         Case Else
-                            p = p + CLeft(WeightSTX, 1)
+                            Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
 
                     End Select
 
@@ -348,16 +348,16 @@ Public Class ConfigProperty
 
                     If Set1_Check.CheckState = CheckState.Checked And Set1_Txt.Text = "." Or Set2_Check.CheckState = CheckState.Checked And Set2_Txt.Text = "." Then
                         'データ保存
-                        Sepa(j, p)
-                        p = ""
+                        Sepa(j, Tmp_Text)
+                        Tmp_Text = ""
                     Else
                         If Comma_Radio.Checked = True Then
-                            p = p & ","
+                            Tmp_Text = Tmp_Text & ","
                         Else
-                            p = p & "."
+                            Tmp_Text = Tmp_Text & "."
                         End If
                     End If
-                    Set1Set2 = False
+                    Decimal_Flag = False
 
                     'Comma
                 Case ","
@@ -367,51 +367,51 @@ Public Class ConfigProperty
                         ' With the period decimal mark, a comma between two digits is kept as a
                         ' thousands mark: "1,234" stays one field. Any other active comma ends the
                         ' field.
-                        If Period_Radio.Checked = True And "0" <= CRight(p, 1) And CRight(p, 1) <= "9" And "0" <= Mid(WeightSTX, 2, 1) And Mid(WeightSTX, 2, 1) <= "9" Then
-                            p = p & CLeft(WeightSTX, 1)
+                        If Period_Radio.Checked = True And "0" <= CRight(Tmp_Text, 1) And CRight(Tmp_Text, 1) <= "9" And "0" <= Mid(WeightSTX, 2, 1) And Mid(WeightSTX, 2, 1) <= "9" Then
+                            Tmp_Text = Tmp_Text & CLeft(WeightSTX, 1)
                         Else
-                            Sepa(j, p)
-                            p = ""
+                            Sepa(j, Tmp_Text)
+                            Tmp_Text = ""
 
                         End If
                     Else
                         '表示
-                        p = p & CLeft(WeightSTX, 1)
+                        Tmp_Text = Tmp_Text & CLeft(WeightSTX, 1)
 
                     End If
-                    Set1Set2 = False
+                    Decimal_Flag = False
 
                 ' Characters 0 to 31 but the tab, which is a separator, are shown as two hex
                 ' digits in angle brackets: 13 becomes "<0D>", from Hex(&H100 + 13) = "10D".
                 Case Chr(0) To Chr(8), Chr(10) To Chr(31)
-                    p = p + "<" & CRight(Hex(&H100 + Asc(CLeft(WeightSTX, 1))), 2) & ">"
+                    Tmp_Text = Tmp_Text + "<" & CRight(Hex(&H100 + Asc(CLeft(WeightSTX, 1))), 2) & ">"
 
                     'その他文字[単位]は[Set1,Set2]無し
                 Case Else
                     '単位処理
 
                     If Unit_Check.CheckState = CheckState.Checked Then
-                        If Set1Set2 = True Then
-                            Sepa(j, p)
+                        If Decimal_Flag = True Then
+                            Sepa(j, Tmp_Text)
 
-                            p = CLeft(WeightSTX, 1)
+                            Tmp_Text = CLeft(WeightSTX, 1)
                         Else
                             Select Case CLeft(WeightSTX, 1)
                                 Case Set1_Txt.Text
                                     If Set1_Check.CheckState = CheckState.Checked Then
-                                        Sepa(j, p)
-                                        p = ""
+                                        Sepa(j, Tmp_Text)
+                                        Tmp_Text = ""
 
                                     Else
-                                        p = p + CLeft(WeightSTX, 1)
+                                        Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                     End If
 
                                 Case Set2_Txt.Text
                                     If Set2_Check.CheckState = CheckState.Checked Then
-                                        Sepa(j, p)
-                                        p = ""
+                                        Sepa(j, Tmp_Text)
+                                        Tmp_Text = ""
                                     Else
-                                        p = p + CLeft(WeightSTX, 1)
+                                        Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                     End If
 
                                     'Space
@@ -423,55 +423,55 @@ Public Class ConfigProperty
                                         ' final character Mid returns "", so the split still
                                         ' happens.
                                         If Mid(WeightSTX, 2, 1) <> " " Then
-                                            Sepa(j, p)
-                                            p = ""
+                                            Sepa(j, Tmp_Text)
+                                            Tmp_Text = ""
                                         End If
-                                        Set1Set2 = False
+                                        Decimal_Flag = False
                                     Else
                                         '表示
-                                        p = p + CLeft(WeightSTX, 1)
+                                        Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                     End If
 
                                 Case Chr(9)
 
                                     'タブ指定チェック
                                     If Tab_Check.CheckState = CheckState.Checked Then
-                                        Sepa(j, p)
-                                        p = ""
+                                        Sepa(j, Tmp_Text)
+                                        Tmp_Text = ""
 
                                     Else
-                                        p = p + CLeft(WeightSTX, 1)
+                                        Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                     End If
 
-                                    Set1Set2 = False
+                                    Decimal_Flag = False
 
                                 Case Else
-                                    p = p + CLeft(WeightSTX, 1)
+                                    Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
 
                             End Select
 
                         End If
-                        Set1Set2 = False
+                        Decimal_Flag = False
 
                     Else
 
                         Select Case CLeft(WeightSTX, 1)
                             Case Set1_Txt.Text
                                 If Set1_Check.CheckState = CheckState.Checked Then
-                                    Sepa(j, p)
-                                    p = ""
+                                    Sepa(j, Tmp_Text)
+                                    Tmp_Text = ""
 
                                 Else
-                                    p = p + CLeft(WeightSTX, 1)
+                                    Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                 End If
 
                             Case Set2_Txt.Text
                                 If Set2_Check.CheckState = CheckState.Checked Then
-                                    Sepa(j, p)
-                                    p = ""
+                                    Sepa(j, Tmp_Text)
+                                    Tmp_Text = ""
 
                                 Else
-                                    p = p + CLeft(WeightSTX, 1)
+                                    Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
 
                                 End If
 
@@ -481,28 +481,28 @@ Public Class ConfigProperty
                                 'スペース指定チェック
                                 If Space_Check.CheckState = CheckState.Checked Or (Set1_Check.CheckState = CheckState.Checked And Set1_Txt.Text = " ") Or (Set2_Check.CheckState = CheckState.Checked And Set2_Txt.Text = " ") Then
                                     If Mid(WeightSTX, 2, 1) <> " " Then
-                                        Sepa(j, p)
+                                        Sepa(j, Tmp_Text)
 
-                                        p = ""
+                                        Tmp_Text = ""
                                     End If
-                                    Set1Set2 = False
+                                    Decimal_Flag = False
                                 Else
                                     '表示
-                                    p = p + CLeft(WeightSTX, 1)
+                                    Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                 End If
 
                             Case Chr(9)
 
                                 'タブ指定チェック
                                 If Tab_Check.CheckState = CheckState.Checked Then
-                                    Sepa(j, p)
-                                    p = ""
+                                    Sepa(j, Tmp_Text)
+                                    Tmp_Text = ""
                                 Else
-                                    p = p + CLeft(WeightSTX, 1)
+                                    Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
                                 End If
-                                Set1Set2 = False
+                                Decimal_Flag = False
                             Case Else
-                                p = p + CLeft(WeightSTX, 1)
+                                Tmp_Text = Tmp_Text + CLeft(WeightSTX, 1)
 
                         End Select
 
@@ -513,8 +513,8 @@ Public Class ConfigProperty
             WeightSTX = CRight(WeightSTX, Len(WeightSTX) - 1)
 
         Loop
-        ' Flushes the last field. This always adds one more column, even when p is empty.
-        Sepa(j, p)
+        ' Flushes the last field. This always adds one more column, even when Tmp_Text is empty.
+        Sepa(j, Tmp_Text)
 
     End Sub
 

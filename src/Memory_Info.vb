@@ -1,11 +1,11 @@
 '一旦ここに記述．
 Public Structure Memory_Info
     ''' <summary>
-    ''' A structure cannot declare a parameterless constructor, so aaa only selects this one and is
-    ''' never read. Use New Memory_Info("") to get these defaults. A plain Dim leaves every String
-    ''' as Nothing and 生存有無 False.
+    ''' A structure cannot declare a parameterless constructor, so Unused only selects this one and
+    ''' is never read. Use New Memory_Info("") to get these defaults. A plain Dim leaves every
+    ''' String as Nothing and 生存有無 False.
     ''' </summary>
-    Public Sub New(ByVal aaa As String)
+    Public Sub New(ByVal Unused As String)
         _名前 = ""
         _SeqNo = 0
         _SepaStart = 0

@@ -517,12 +517,12 @@ Public Class WinCT_For_Wireless
             m_Rx_OK_Flg = False
             m_Err = False
             Dim No As Integer = 0
-            Dim int1 As Integer
+            Dim ChannelNo As Integer
             For Set_Series As Integer = 0 To 1
                 ' The channel goes out as upper-case hex without padding: 11 becomes "B", 26
                 ' becomes "1A".
-                int1 = Val(Setting.Channel_Box.Text)
-                g_RS232C.WriteLine("ATSTARTPAN " & Convert.ToString(int1, 16).ToUpper & " " & Setting.PAN_ID_Box.Text)
+                ChannelNo = Val(Setting.Channel_Box.Text)
+                g_RS232C.WriteLine("ATSTARTPAN " & Convert.ToString(ChannelNo, 16).ToUpper & " " & Setting.PAN_ID_Box.Text)
                 Do
                     System.Windows.Forms.Application.DoEvents()
                     If m_Err = True Then
@@ -1345,16 +1345,16 @@ Public Class WinCT_For_Wireless
         ' Shift-JIS, comma-separated, no quoting, CR LF after every row including the last. A cell
         ' containing a comma reads back as two cells.
         For line As Integer = 0 To DataGridView2.Rows.Count - 1
-            For row As Integer = 0 To DataGridView2.Columns.Count - 1
-                Dim stBuilder As String = ""
-                If DataGridView2.Rows(line).Cells(row).Value IsNot Nothing Then
-                    stBuilder = DataGridView2.Rows(line).Cells(row).Value.ToString
+            For column As Integer = 0 To DataGridView2.Columns.Count - 1
+                Dim CellText As String = ""
+                If DataGridView2.Rows(line).Cells(column).Value IsNot Nothing Then
+                    CellText = DataGridView2.Rows(line).Cells(column).Value.ToString
                 End If
 
-                If row < DataGridView2.Columns.Count - 1 Then
-                    stBuilder = stBuilder & ","
+                If column < DataGridView2.Columns.Count - 1 Then
+                    CellText = CellText & ","
                 End If
-                sw.Write(stBuilder)
+                sw.Write(CellText)
             Next
             sw.Write(vbCrLf)
         Next
@@ -1438,17 +1438,17 @@ Public Class WinCT_For_Wireless
     Private Sub DataSift(ByVal i As Integer, ByVal k As Integer)
         'DataGrid1クリア後上段データ付け
 
-        Dim a As Integer
+        Dim Row As Integer
         ' Moves every cell from column k + 1 onward one column right in all rows and blanks column
         ' k + 1. The caller has already added a column at the end, so ColumnCount - 2 is the old
         ' last column.
         Dim Column As Integer
 
-        For a = 0 To DataGridView2.RowCount - 1
+        For Row = 0 To DataGridView2.RowCount - 1
             For Column = DataGridView2.ColumnCount - 2 To k Step -1
-                DataGridView2.Item(Column + 1, a).Value = DataGridView2.Item(Column, a).Value
+                DataGridView2.Item(Column + 1, Row).Value = DataGridView2.Item(Column, Row).Value
             Next
-            DataGridView2.Item(k + 1, a).Value = ""
+            DataGridView2.Item(k + 1, Row).Value = ""
         Next
 
 
@@ -2003,16 +2003,16 @@ Public Class WinCT_For_Wireless
         ' Same format as SaveExcel: Shift-JIS, unquoted, CR LF after every row.
         Dim sw As New StreamWriter(fp, False, System.Text.Encoding.GetEncoding("SHIFT-JIS"))
         For line As Integer = 0 To DataGridView2.Rows.Count - 1
-            For row As Integer = 0 To DataGridView2.Columns.Count - 1
-                Dim stBuilder As String = ""
-                If DataGridView2.Rows(line).Cells(row).Value IsNot Nothing Then
-                    stBuilder = DataGridView2.Rows(line).Cells(row).Value.ToString
+            For column As Integer = 0 To DataGridView2.Columns.Count - 1
+                Dim CellText As String = ""
+                If DataGridView2.Rows(line).Cells(column).Value IsNot Nothing Then
+                    CellText = DataGridView2.Rows(line).Cells(column).Value.ToString
                 End If
 
-                If row < DataGridView2.Columns.Count - 1 Then
-                    stBuilder = stBuilder & ","
+                If column < DataGridView2.Columns.Count - 1 Then
+                    CellText = CellText & ","
                 End If
-                sw.Write(stBuilder)
+                sw.Write(CellText)
             Next
             sw.Write(vbCrLf)
         Next
