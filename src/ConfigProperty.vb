@@ -184,7 +184,7 @@ Public Class ConfigProperty
         Array.Clear(HeadData, 0, 9)
 
         If Config.Visible = True Then
-            Config.MakeRowData(g_DGV1ListData(m_SelectRow - 1), HeadData)
+            Config.MakeRowData(g_DGV1ListData(SelectNo), HeadData)
 
             Config.DataGridView1(1, m_SelectRow).Value = g_DGV1ListData(SelectNo).名前
             Config.DataGridView1(2, m_SelectRow).Value = g_DGV1ListData(SelectNo).MAC_Address
@@ -226,9 +226,9 @@ Public Class ConfigProperty
         ' Frame: "ATTXDATAU 0 0 <short address> <length> <command>". The length is padded to two
         ' digits, so "Q" gives "01"; a command of 100 or more characters gives three digits. With
         ' On Error Resume Next, a failing write is not reported.
-        g_RS232C.WriteLine("ATTXDATAU 0 0 " + g_DGV1ListData(m_SelectRow - 1).ShortAddress + " " + Command_Txt.Text.ToString.Length.ToString("00") + " " + Command_Txt.Text)
+        g_RS232C.WriteLine("ATTXDATAU 0 0 " + g_DGV1ListData(m_SelectRow - 1).ShortAddress + " " + Command_Txt.Text.Length.ToString("00") + " " + Command_Txt.Text)
 
-        Console.WriteLine("ATTXDATAU 0 0 " + g_DGV1ListData(m_SelectRow - 1).ShortAddress + " " + Command_Txt.Text.ToString.Length.ToString("00") + " " + Command_Txt.Text)
+        Console.WriteLine("ATTXDATAU 0 0 " + g_DGV1ListData(m_SelectRow - 1).ShortAddress + " " + Command_Txt.Text.Length.ToString("00") + " " + Command_Txt.Text)
 
     End Sub
 

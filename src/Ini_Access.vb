@@ -9,7 +9,6 @@ Public Class Ini_Access
     ''' string.
     ''' </summary>
     Function GetIniData(ByVal ApName As String, ByVal KeyName As String) As String
-        Dim ret As Integer
         ' The API writes the value into this 255-character buffer and ends it with a null
         ' character. Longer values are cut to fit.
         Dim RetVal As String = Space(255)
@@ -17,7 +16,7 @@ Public Class Ini_Access
 
         [nothing] =""  'iniファイルにキーがない時に返ってくる値
         '設定情報を読み込む。上記外のキーについては失敗し、nothingの値が返ってくる。
-        ret = GetPrivateProfileString(ApName, KeyName, [nothing], RetVal, Len(RetVal), m_FileName)
+        GetPrivateProfileString(ApName, KeyName, [nothing], RetVal, Len(RetVal), m_FileName)
         ' Keep only the text before the first null, dropping the spaces left in the buffer after
         ' it.
         Return Left(RetVal, InStr(RetVal, vbNullChar) - 1)
@@ -25,8 +24,7 @@ Public Class Ini_Access
     End Function
 
     Sub WriteIniData(ByVal ApName As String, ByVal KeyName As String, ByVal Param As String)
-        Dim ret As Integer
-        ret = WritePrivateProfileString(ApName, KeyName, Param, m_FileName)
+        WritePrivateProfileString(ApName, KeyName, Param, m_FileName)
     End Sub
     ''' <summary>
     ''' Every read and write goes to this file.

@@ -100,15 +100,10 @@ Module Main_Module
     Public Sub MemoryInfoTog_Router()
 
         For Cnt = 0 To g_RouterData.Count - 1
-            Dim RowStr As String
-            Dim ValueStr() As String
             Dim cap As String
 
-
-            RowStr = g_RouterData(Cnt)
             '以下ファイルのフォーマット
             '"番地1:","PAN_ID","受信周波数","MACアドレス","ショートアドレス","命令","項目1","項目2",UnitとComma、Space、TAB、の有無,Date、Timeの有無、小数点...
-            ValueStr = RowStr.Split(New [Char]() {ControlChars.NullChar, ","})
 
             ' The nine flag values are joined in the same order that Mid reads them back,
             ' positions 1 to 9. Each flag must be one character or later flags shift.
@@ -132,15 +127,10 @@ Module Main_Module
     Public Sub g_StartUpMemoryInfoTog_StartUpRouter()
 
         For Cnt = 0 To g_StartUpRouterData.Count - 1
-            Dim RowStr As String
-            Dim ValueStr() As String
             Dim cap As String
 
-
-            RowStr = g_StartUpRouterData(Cnt)
             '以下ファイルのフォーマット
             '"番地1:","PAN_ID","受信周波数","MACアドレス","ショートアドレス","命令","項目1","項目2",UnitとComma、Space、TAB、の有無,Date、Timeの有無、小数点...
-            ValueStr = RowStr.Split(New [Char]() {ControlChars.NullChar, ","})
 
             cap = g_StartUpDGV1ListData(Cnt).Unit有無 & g_StartUpDGV1ListData(Cnt).Comma有無 & _
                     g_StartUpDGV1ListData(Cnt).Space有無 & g_StartUpDGV1ListData(Cnt).Tab有無 & _
@@ -162,15 +152,10 @@ Module Main_Module
     Public Sub g_AgilityUpMemoryInfoTog_AgilityUpRouter()
 
         For Cnt = 0 To g_AgilityRouterData.Count - 1
-            Dim RowStr As String
-            Dim ValueStr() As String
             Dim cap As String
 
-
-            RowStr = g_AgilityRouterData(Cnt)
             '以下ファイルのフォーマット
             '"番地1:","PAN_ID","受信周波数","MACアドレス","ショートアドレス","命令","項目1","項目2",UnitとComma、Space、TAB、の有無,Date、Timeの有無、小数点...
-            ValueStr = RowStr.Split(New [Char]() {ControlChars.NullChar, ","})
 
             cap = g_AgilityDGV1ListData(Cnt).Unit有無 & g_AgilityDGV1ListData(Cnt).Comma有無 & _
                     g_AgilityDGV1ListData(Cnt).Space有無 & g_AgilityDGV1ListData(Cnt).Tab有無 & _
@@ -337,7 +322,7 @@ Module Main_Module
                 ' saved.
                 g_StartUpRouterData.Clear()
                 For Cnt = 0 To g_RouterData.Count - 1
-                    g_StartUpRouterData.Add(g_RouterData(Cnt).Clone)
+                    g_StartUpRouterData.Add(g_RouterData(Cnt))
                 Next
                 e.Cancel = False
                 Return False
@@ -377,7 +362,7 @@ Module Main_Module
                         '現在のConigData記録の保持
                         g_StartUpRouterData.Clear()
                         For Cnt = 0 To g_RouterData.Count - 1
-                            g_StartUpRouterData.Add(g_RouterData(Cnt).Clone)
+                            g_StartUpRouterData.Add(g_RouterData(Cnt))
                         Next
                         e.Cancel = False
                         Return False

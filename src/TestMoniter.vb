@@ -39,8 +39,7 @@ Public Class TestMoniter
         Call DGV1Init()
 
         'テストかモニターか
-        Dim Item = WinCT_For_Wireless.Test_Btn.Text
-        Select Case Item
+        Select Case WinCT_For_Wireless.Test_Btn.Text
             Case "Test"
                 If WinCT_For_Wireless.ALL_CheckBox.CheckState = CheckState.Checked Then
                     WinCT_For_Wireless.CommandSend()
@@ -158,7 +157,6 @@ Public Class TestMoniter
         ' Characters 1 and 2 are the header, 3 is a separator and the signed weight starts at 4.
         HedderItem = Mid(WeightSend, 1, 2)
         WeightItem = Mid(WeightSend, 4, 9)
-        Dim Polarity As String = Mid(WeightSend, 13, 3) 'Weightデータの符号部分((1)2,(2)-3,(3)4)取り込み
 
         If DataGridView1Index <> -1 Then
             m_ClearTimeCnt(DataGridView1Index) = 0

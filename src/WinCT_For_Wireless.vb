@@ -239,9 +239,8 @@ Public Class WinCT_For_Wireless
                     Next
                     MemoryInfoTog_Router()
                     'Appツール上位
-                    Dim m() As String = System.IO.File.ReadAllLines(g_ConfigPass, g_enc)
                     g_AgilityRouterData.Clear()
-                    g_AgilityRouterData.AddRange(m)
+                    g_AgilityRouterData.AddRange(System.IO.File.ReadAllLines(g_ConfigPass, g_enc))
                     g_AgilityRouterTog_AgilityDGV1ListData("All", 0)
 
                     For l As Integer = 0 To g_AgilityRouterData.Count - 1
@@ -249,8 +248,7 @@ Public Class WinCT_For_Wireless
                     Next
                     g_AgilityUpMemoryInfoTog_AgilityUpRouter()
 
-                    Dim n() As String = g_AgilityRouterData.ToArray
-                    File.WriteAllLines(g_ConfigPass, n, g_enc)
+                    File.WriteAllLines(g_ConfigPass, g_AgilityRouterData.ToArray, g_enc)
                     m_ECMemory = False
 
                     ' Exit Sub leaves the byte loop. Bytes read after this line in the same chunk
@@ -277,9 +275,7 @@ Public Class WinCT_For_Wireless
                 End If
 
                 '電文データのキャッチ
-                Dim a As String = DataCheck(RxData)
-
-                Select Case a
+                Select Case DataCheck(RxData)
                     Case "EJOINED"   '子機登録
                         Dim No As Integer = 0
 
@@ -516,7 +512,6 @@ Public Class WinCT_For_Wireless
             '4.ﾓｼﾞｭｰﾙのANNOUNSE動作開始
             m_Rx_OK_Flg = False
             m_Err = False
-            Dim No As Integer = 0
             Dim ChannelNo As Integer
             For Set_Series As Integer = 0 To 1
                 ' The channel goes out as upper-case hex without padding: 11 becomes "B", 26
@@ -903,14 +898,12 @@ Public Class WinCT_For_Wireless
                     g_DGV1ListData(i).ShortAddress = Set_Shorts_Address
 
                     MemoryInfoTog_Router()
-                    Dim b() As String = g_RouterData.ToArray
-
-                    File.WriteAllLines(g_ConfigPass, b, g_enc)
+                    File.WriteAllLines(g_ConfigPass, g_RouterData.ToArray, g_enc)
                     '起動時の設定に復旧
                     g_StartUpRouterData.Clear()
 
                     For StartUp As Integer = 0 To g_RouterData.Count - 1
-                        g_StartUpRouterData.Add(g_RouterData.Item(StartUp).Clone)
+                        g_StartUpRouterData.Add(g_RouterData.Item(StartUp))
                     Next
 
                 End If
@@ -2075,9 +2068,8 @@ Public Class WinCT_For_Wireless
         ' list is rebuilt to match what was saved.
         g_RS232C.WriteLine("ATSTRPERDATA")
 
-        Dim k() As String = g_RouterData.ToArray
         Err.Clear()
-        File.WriteAllLines(g_ConfigPass, k, g_enc)
+        File.WriteAllLines(g_ConfigPass, g_RouterData.ToArray, g_enc)
         ' A file that could not be written is reported instead of the success message.
         If Err.Number <> 0 Then
             MsgBox(Err.Description, MsgBoxStyle.Critical, g_WindTitle)
@@ -2089,7 +2081,7 @@ Public Class WinCT_For_Wireless
 
         For StartUp As Integer = 0 To g_RouterData.Count - 1
 
-            g_StartUpRouterData.Add(g_RouterData.Item(StartUp).Clone)
+            g_StartUpRouterData.Add(g_RouterData.Item(StartUp))
 
         Next
 
@@ -2202,7 +2194,7 @@ Public Class WinCT_For_Wireless
                     Case Else
                         For Retry_Serios As Integer = 0 To RetryCnt
                             m_Err = False
-                            g_RS232C.WriteLine("ATTXDATAU 0 0 " & g_DGV1ListData(i).ShortAddress & " " & (ComboBox1.Text.ToString.Length + 1).ToString("00") & " " & ComboBox1.Text & w(i).ToString)  'コマンド送信
+                            g_RS232C.WriteLine("ATTXDATAU 0 0 " & g_DGV1ListData(i).ShortAddress & " " & (ComboBox1.Text.Length + 1).ToString("00") & " " & ComboBox1.Text & w(i).ToString)  'コマンド送信
                             Send_Time = System.Environment.TickCount
                             Do
                                 System.Windows.Forms.Application.DoEvents()
@@ -2241,7 +2233,7 @@ Public Class WinCT_For_Wireless
                 '初回送信データ
                 For Retry_Serios As Integer = 0 To RetryCnt
                     m_Err = False
-                    g_RS232C.WriteLine("ATTXDATAU 0 0 " & g_DGV1ListData(i).ShortAddress & " " & g_DGV1ListData(i).Command.ToString.Length.ToString("00") & " " & g_DGV1ListData(i).Command)  'コマンド送信
+                    g_RS232C.WriteLine("ATTXDATAU 0 0 " & g_DGV1ListData(i).ShortAddress & " " & g_DGV1ListData(i).Command.Length.ToString("00") & " " & g_DGV1ListData(i).Command)  'コマンド送信
                     Send_Time = System.Environment.TickCount
                     Do
                         System.Windows.Forms.Application.DoEvents()
@@ -2298,12 +2290,12 @@ Public Class WinCT_For_Wireless
 
                 Set_Name(Leave_no) = g_StartUpDGV1ListData(k).名前
                 Set_DGV1ListNo(Leave_no) = k
-                g_RouterData.Add(g_StartUpRouterData(k).Clone)
+                g_RouterData.Add(g_StartUpRouterData(k))
 
                 Leave_no += 1
 JMP:
                 If m_Rx_OK_Flg = True Then
-                    g_RouterData.Add(g_StartUpRouterData(k).Clone)
+                    g_RouterData.Add(g_StartUpRouterData(k))
 
                     Exit For
 
