@@ -131,7 +131,7 @@ Public Class Config
 
         '******* DataGridView1の該当する部分を削除
         結果 = MessageBox.Show("Will you Delete" & Chr(34) & UnitName & Chr(34) & "?", _
-                                    "WinCT for Wireless", _
+                                    g_WindTitle, _
                                    MessageBoxButtons.YesNo, _
                                    MessageBoxIcon.Question, _
                                    MessageBoxDefaultButton.Button1)

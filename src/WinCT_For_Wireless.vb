@@ -1876,7 +1876,7 @@ Public Class WinCT_For_Wireless
         If DataGridView2.ColumnCount >= 2 Then
 
             Dim RetCode As DialogResult = MessageBox.Show("Will you clear this data ?", _
-                                                          "WinCT for Wireless", _
+                                                          g_WindTitle, _
                                                           MessageBoxButtons.YesNo, _
                                                           MessageBoxIcon.Exclamation)
 
@@ -2018,7 +2018,7 @@ Public Class WinCT_For_Wireless
         ' More than the numbering column means data is present.
         If DataGridView2.ColumnCount >= 2 Then
             Dim RetCode As DialogResult = MessageBox.Show("Will you clear this data ?", _
-                                             "WinCT for Wireless", _
+                                             g_WindTitle, _
                                              MessageBoxButtons.YesNo, _
                                              MessageBoxIcon.Question)
 
@@ -2086,7 +2086,7 @@ Public Class WinCT_For_Wireless
         Next
 
         MessageBox.Show("Saving Succesful ", _
-                           "WinCT for Wireless", _
+                           g_WindTitle, _
                            MessageBoxButtons.OK, _
                            MessageBoxIcon.Information)
 
