@@ -35,14 +35,14 @@ Partial Class WinCT_For_Wireless
         Me.SaveConfigToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.EndXToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SettingSToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.OpenToolStripMenuItem2 = New System.Windows.Forms.ToolStripMenuItem
+        Me.SettingOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ConfigGToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.OpenToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ConfigOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.CopyCToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.AllAreaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.SelectAreaToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.ExcelEToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
-        Me.OpenToolStripMenuItem3 = New System.Windows.Forms.ToolStripMenuItem
+        Me.ExcelOpenToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem
         Me.Command_Data = New System.Windows.Forms.GroupBox
         Me.ComboBox1 = New System.Windows.Forms.ComboBox
         Me.ALL_CheckBox = New System.Windows.Forms.CheckBox
@@ -140,7 +140,7 @@ Partial Class WinCT_For_Wireless
         '
         'SettingSToolStripMenuItem
         '
-        Me.SettingSToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem2})
+        Me.SettingSToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.SettingOpenToolStripMenuItem})
         Me.SettingSToolStripMenuItem.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.SettingSToolStripMenuItem.Name = "SettingSToolStripMenuItem"
         Me.SettingSToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys)
@@ -148,15 +148,15 @@ Partial Class WinCT_For_Wireless
         Me.SettingSToolStripMenuItem.Size = New System.Drawing.Size(100, 20)
         Me.SettingSToolStripMenuItem.Text = "Setting(&S)"
         '
-        'OpenToolStripMenuItem2
+        'SettingOpenToolStripMenuItem
         '
-        Me.OpenToolStripMenuItem2.Name = "OpenToolStripMenuItem2"
-        Me.OpenToolStripMenuItem2.Size = New System.Drawing.Size(108, 22)
-        Me.OpenToolStripMenuItem2.Text = "Open"
+        Me.SettingOpenToolStripMenuItem.Name = "SettingOpenToolStripMenuItem"
+        Me.SettingOpenToolStripMenuItem.Size = New System.Drawing.Size(108, 22)
+        Me.SettingOpenToolStripMenuItem.Text = "Open"
         '
         'ConfigGToolStripMenuItem
         '
-        Me.ConfigGToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem1})
+        Me.ConfigGToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ConfigOpenToolStripMenuItem})
         Me.ConfigGToolStripMenuItem.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ConfigGToolStripMenuItem.Name = "ConfigGToolStripMenuItem"
         Me.ConfigGToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.G), System.Windows.Forms.Keys)
@@ -164,11 +164,11 @@ Partial Class WinCT_For_Wireless
         Me.ConfigGToolStripMenuItem.Size = New System.Drawing.Size(92, 20)
         Me.ConfigGToolStripMenuItem.Text = "Config(&G)"
         '
-        'OpenToolStripMenuItem1
+        'ConfigOpenToolStripMenuItem
         '
-        Me.OpenToolStripMenuItem1.Name = "OpenToolStripMenuItem1"
-        Me.OpenToolStripMenuItem1.Size = New System.Drawing.Size(108, 22)
-        Me.OpenToolStripMenuItem1.Text = "Open"
+        Me.ConfigOpenToolStripMenuItem.Name = "ConfigOpenToolStripMenuItem"
+        Me.ConfigOpenToolStripMenuItem.Size = New System.Drawing.Size(108, 22)
+        Me.ConfigOpenToolStripMenuItem.Text = "Open"
         '
         'CopyCToolStripMenuItem
         '
@@ -194,18 +194,18 @@ Partial Class WinCT_For_Wireless
         '
         'ExcelEToolStripMenuItem
         '
-        Me.ExcelEToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenToolStripMenuItem3})
+        Me.ExcelEToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ExcelOpenToolStripMenuItem})
         Me.ExcelEToolStripMenuItem.Font = New System.Drawing.Font("Courier New", 9.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.ExcelEToolStripMenuItem.Name = "ExcelEToolStripMenuItem"
         Me.ExcelEToolStripMenuItem.ShortcutKeys = CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.E), System.Windows.Forms.Keys)
         Me.ExcelEToolStripMenuItem.Size = New System.Drawing.Size(84, 20)
         Me.ExcelEToolStripMenuItem.Text = "Excel(&E)"
         '
-        'OpenToolStripMenuItem3
+        'ExcelOpenToolStripMenuItem
         '
-        Me.OpenToolStripMenuItem3.Name = "OpenToolStripMenuItem3"
-        Me.OpenToolStripMenuItem3.Size = New System.Drawing.Size(108, 22)
-        Me.OpenToolStripMenuItem3.Text = "Open"
+        Me.ExcelOpenToolStripMenuItem.Name = "ExcelOpenToolStripMenuItem"
+        Me.ExcelOpenToolStripMenuItem.Size = New System.Drawing.Size(108, 22)
+        Me.ExcelOpenToolStripMenuItem.Text = "Open"
         '
         'Command_Data
         '
@@ -477,10 +477,10 @@ Partial Class WinCT_For_Wireless
     Friend WithEvents DataGridView1 As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridView2 As System.Windows.Forms.DataGridView
     Friend WithEvents FileName As System.Windows.Forms.Label
-    Friend WithEvents OpenToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OpenToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents SettingOpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConfigOpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents EndXToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents OpenToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ExcelOpenToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Tx_IntervalTimer As System.Windows.Forms.Timer
     Friend WithEvents AllAreaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents SelectAreaToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem

@@ -1281,18 +1281,18 @@ Public Class WinCT_For_Wireless
         pi.SetValue(DB, setting, Nothing)
     End Sub
 
-    Private Sub OpenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem1.Click
+    Private Sub ConfigOpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ConfigOpenToolStripMenuItem.Click
         Config.Show()
         Config.Activate()
     End Sub
 
-    Private Sub OpenToolStripMenuItem2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem2.Click
+    Private Sub SettingOpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingOpenToolStripMenuItem.Click
         Setting.ShowDialog()
         Setting.Activate()
     End Sub
 
     '上段入力データExcel表示
-    Private Sub OpenToolStripMenuItem3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem3.Click
+    Private Sub ExcelOpenToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExcelOpenToolStripMenuItem.Click
 
         IO.Directory.CreateDirectory(Application.StartupPath & "\data")
         ' The ".csv" test is case-sensitive: "Data.CSV" becomes "Data.CSV.csv". An existing file

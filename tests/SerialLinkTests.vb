@@ -10,7 +10,7 @@ Public Class SerialLinkTests
             Run(Sub()
                     StartProgram(standin.Port)
                     Dim setting As Setting = My.MyProject.Forms.Setting
-                    InModal(setting, Sub() Click(Main.OpenToolStripMenuItem2),
+                    InModal(setting, Sub() Click(Main.SettingOpenToolStripMenuItem),
                             Sub()
                                 setting.PAN_ID_Box.Text = "1G"
                                 Raise(setting.PAN_ID_Box, "OnLostFocus", EventArgs.Empty)
@@ -46,7 +46,7 @@ Public Class SerialLinkTests
             Run(Sub()
                     StartProgram(standin.Port, Unit("Scale A", 9).Replace("-000009,", "-000001,"))
                     Dim setting As Setting = My.MyProject.Forms.Setting
-                    InModal(setting, Sub() Click(Main.OpenToolStripMenuItem2),
+                    InModal(setting, Sub() Click(Main.SettingOpenToolStripMenuItem),
                             Sub()
                                 Click(setting.Setting_Start_Btn)
                                 WaitFor(Function() g_DGV1ListData(0).ShortAddress = "0001")

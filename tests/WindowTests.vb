@@ -17,7 +17,7 @@ Public Class WindowTests
     ''' selected.
     ''' </summary>
     Private Sub OpenConfigAt(ByVal row As Integer)
-        Click(Main.OpenToolStripMenuItem1)
+        Click(Main.ConfigOpenToolStripMenuItem)
         Raise(Config, "OnActivated", EventArgs.Empty)
         Config.DataGridView1.CurrentCell = Config.DataGridView1(1, row)
         Config.DataGridView1.Refresh()
@@ -183,7 +183,7 @@ Public Class WindowTests
                 Main.FileName.Text = "Lot7"
                 Console.SetOut(said)
                 Try
-                    Click(Main.OpenToolStripMenuItem3)
+                    Click(Main.ExcelOpenToolStripMenuItem)
                 Finally
                     Console.SetOut(out)
                 End Try
