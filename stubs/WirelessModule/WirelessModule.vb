@@ -63,7 +63,7 @@ Module WirelessModule
             Case "ATTXDATAU"
                 ' ATTXDATAU 0 0 <short address> <length> <data>. The send has no acknowledgement, so
                 ' the module takes it for a unit that joined, even one that is switched off.
-                Dim u As Unit = Units.FirstOrDefault(Function(j) j.ShortAddress = word(3))
+                Dim u As Unit = Find(word(3))
                 If u Is Nothing Then
                     Send("FAIL ER")
                 Else
@@ -74,12 +74,13 @@ Module WirelessModule
             Case "ATTXEACK"
                 ' A unit that joined but is switched off never acknowledges: the module gives up
                 ' after 1.5 s, longer than the program waits, and then answers FAIL ER.
-                If Find(word(1)) IsNot Nothing Then
-                    Send("OK")
-                ElseIf Units.Any(Function(u) u.ShortAddress = word(1)) Then
-                    Later(1500, {"FAIL ER"})
-                Else
+                Dim u As Unit = Find(word(1))
+                If u Is Nothing Then
                     Send("FAIL ER")
+                ElseIf u.IsOn Then
+                    Send("OK")
+                Else
+                    Later(1500, {"FAIL ER"})
                 End If
             Case "ATNETRECOVER"
                 ' The recovery ends with a second OK.
@@ -95,10 +96,10 @@ Module WirelessModule
     End Sub
 
     ''' <summary>
-    ''' A switched-off unit is not found.
+    ''' The unit that joined with this short address, switched on or off, or Nothing.
     ''' </summary>
     Private Function Find(ByVal shortAddress As String) As Unit
-        Return Units.FirstOrDefault(Function(u) u.IsOn AndAlso u.ShortAddress = shortAddress)
+        Return Units.FirstOrDefault(Function(u) u.ShortAddress = shortAddress)
     End Function
 
     ''' <summary>
@@ -146,7 +147,7 @@ Module WirelessModule
                     Units.First(Function(u) u.ShortAddress = word(1)).IsOn = (word(0).ToUpper = "ON")
                 Case Else
                     Dim u As Unit = Find(word(0))
-                    If u IsNot Nothing Then Send(Reading(u, "_"c, If(word.Length > 1, String.Join(" ", word.Skip(1)), Nothing)))
+                    If u IsNot Nothing AndAlso u.IsOn Then Send(Reading(u, "_"c, If(word.Length > 1, String.Join(" ", word.Skip(1)), Nothing)))
             End Select
         Loop
     End Sub
